@@ -1258,9 +1258,9 @@ Public Class IP_Deathentry
             deathentrydto.BD_CODE = hdBedCode.Value.Replace("'", "")
             deathentrydto.DRC_ADDOCODE = CType(Me.hdDocCode.Value, String).Replace("'", "")
             deathentrydto.DRC_DECDOCODE = CType(Me.hdndocode.Value, String).Replace("'", "")
-            ' Type of death keeps apostrophes by doubling them. The other text fields drop
-            ' apostrophes entirely.
-            deathentrydto.DRC_TYPE = txtTypeOfDeath.Text.Replace("'", "''")
+            ' Type of death keeps apostrophes as typed. The other text fields drop apostrophes
+            ' entirely.
+            deathentrydto.DRC_TYPE = txtTypeOfDeath.Text
             Dim bvc As Boolean
 
             ' Both checkboxes are stored as "Y" or "N".
