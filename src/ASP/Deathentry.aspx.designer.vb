@@ -7,6 +7,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class ip_deathentry_aspx
         Inherits Global.IP_Deathentry
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -323,7 +324,7 @@ Namespace ASP
             Me.divdetails = __ctrl
             __ctrl.ID = "divdetails"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "LGBorder")
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%;box-sizing:border-box;" & vbCrLf & "                            height: 25px; color: Black; padding: 0px; " & vbCrLf & "                            background-color: rgb(221,221,221); color: black; text-shadow: none; text-transform: uppercase;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%;box-sizing:border-box;" & vbCrLf & "                            height: 25px; padding: 0px; " & vbCrLf & "                            background-color: rgb(221,221,221); color: black; text-shadow: none; text-transform: uppercase;")
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(25134, 458, True))
             Dim __ctrl1 As HtmlGenericControl = Me.__BuildControlrefno()
@@ -1068,6 +1069,10 @@ Namespace ASP
             __parser.AddParsedSubObject(__ctrl1)
             Dim __ctrl2 As ListItem = Me.__BuildControl__control39()
             __parser.AddParsedSubObject(__ctrl2)
+            ' Its items are also its data source, so a DataBind, which clears them under Mono, adds them again.
+            __ctrl.DataSource = New ListItem() {__ctrl1, __ctrl2}
+            __ctrl.DataTextField = "Text"
+            __ctrl.DataValueField = "Value"
             Return __ctrl
         End Function
 
@@ -1107,6 +1112,10 @@ Namespace ASP
             __parser.AddParsedSubObject(__ctrl1)
             Dim __ctrl2 As ListItem = Me.__BuildControl__control43()
             __parser.AddParsedSubObject(__ctrl2)
+            ' Its items are also its data source, so a DataBind, which clears them under Mono, adds them again.
+            __ctrl.DataSource = New ListItem() {__ctrl1, __ctrl2}
+            __ctrl.DataTextField = "Text"
+            __ctrl.DataValueField = "Value"
             Return __ctrl
         End Function
 
@@ -1203,7 +1212,7 @@ Namespace ASP
             Dim __ctrl As HtmlGenericControl = New HtmlGenericControl("div")
             Me.DvDataTable = __ctrl
             __ctrl.ID = "DvDataTable"
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "color: Black; width: 100%; margin-top: -10px;" & vbCrLf & "                            height: auto; padding-top: 10px; float: left;height:24%;" & vbCrLf & "                        ")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "color: Black; width: 100%; margin-top: -10px;" & vbCrLf & "                            padding-top: 10px; float: left;height:24%;" & vbCrLf & "                        ")
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                              "))
             Dim __ctrl1 As HtmlInputHidden = Me.__BuildControlhdnMandatoryRepDt()
