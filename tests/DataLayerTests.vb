@@ -13,8 +13,8 @@ Public Class DataLayerTests
 
     <SetUp>
     Public Sub NewHospitalAndPatient()
-        _hospital = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        _patient = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        _hospital = NewId()
+        _patient = NewId()
     End Sub
 
     Private Function NewEntry(ByVal regNo As String) As DeathEntryDto
@@ -28,14 +28,8 @@ Public Class DataLayerTests
         Return New DeathIcdDto With {.IC_CODE = code, .OLD_IC_CODE = "", .PRIMARY = level, .ODN_REPORT = "2", .ICC_VERSION = "10"}
     End Function
 
-    ''' <summary>The DR_SLNO of the test patient's entry, found through the page's own duplicate check and the database.</summary>
     Private Function SavedSlno() As String
-        Using con As New Npgsql.NpgsqlConnection(System.Configuration.ConfigurationManager.ConnectionStrings("HospitalDb").ConnectionString)
-            con.Open()
-            Dim cmd As New Npgsql.NpgsqlCommand("SELECT MAX(dr_slno) FROM death_register WHERE pt_no = @p", con)
-            cmd.Parameters.AddWithValue("p", _patient)
-            Return cmd.ExecuteScalar().ToString()
-        End Using
+        Return LatestEntry(_patient)
     End Function
 
     <Test>
