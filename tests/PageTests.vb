@@ -32,6 +32,11 @@ Public Class PageTests
         _page.Post("ImbtnFootAddRow", "txtFooterDesc", description, "txtFooterCode", code)
     End Sub
 
+    ''' <summary>Clicks a button of the listed cause with that Sl #.</summary>
+    Private Sub ClickRow(ByVal slno As String, ByVal button As String)
+        _page.Post(_page.Fields.First(Function(f) f(0).EndsWith("$hidSlno") AndAlso f(1) = slno)(0).Replace("hidSlno", button))
+    End Sub
+
     ''' <summary>Finds a new inpatient admitted two days ago, adds a cause and saves; the entry's DR_SLNO.</summary>
     Private Function SavedEntry(ByVal ptNo As String) As String
         Find(ptNo)
@@ -83,13 +88,13 @@ Public Class PageTests
         Assert.That(_page.Html, Does.Contain(">Principal</span>"))
         Assert.That(_page.Html, Does.Contain("<option value=""1"">Principal</option>"), "the footer keeps its levels")
 
-        _page.Post(_page.Fields.First(Function(f) f(0).EndsWith("$hidSlno") AndAlso f(1) = "2")(0).Replace("hidSlno", "ImbtnEditRow"))
+        ClickRow("2", "ImbtnEditRow")
         Assert.That(_page.Field("txtFooterDesc"), [Is].EqualTo("Sepsis"))
         Assert.That(_page.Field("hdnMode"), [Is].EqualTo("E"))
         AddCause("Septic shock", "R57.2")
         Assert.That(_page.Column("hidicc_desc"), [Is].EqualTo({"Pneumonia", "Septic shock"}), "the edited row is updated in place")
 
-        _page.Post(_page.Fields.First(Function(f) f(0).EndsWith("$hidSlno") AndAlso f(1) = "1")(0).Replace("hidSlno", "ImbtnDeleteRow"))
+        ClickRow("1", "ImbtnDeleteRow")
         Assert.That(_page.Column("hidicc_desc"), [Is].EqualTo({"Septic shock"}))
 
         _page.Post("ImbtnFootClear", "txtFooterDesc", "Typed", "txtFooterCode", "X1")
@@ -219,7 +224,7 @@ Public Class PageTests
         AddCause("First", "A")
         AddCause("Second", "B")
         AddCause("Third", "C")
-        _page.Post(_page.Fields.First(Function(f) f(0).EndsWith("$hidSlno") AndAlso f(1) = "2")(0).Replace("hidSlno", "ImbtnDeleteRow"))
+        ClickRow("2", "ImbtnDeleteRow")
         Assert.That(_page.Column("hidSlno"), [Is].EqualTo({"1", "2"}))
         Assert.That(_page.Column("hidicc_desc"), [Is].EqualTo({"First", "Third"}))
     End Sub

@@ -1,20 +1,10 @@
-Imports System.Configuration
-Imports Npgsql
+Imports Cylaza.Mediware.CAS.Domain
 
-''' <summary>The test database, the one the served page uses (App.config): rows of the tests' own.</summary>
+''' <summary>
+''' The test database, the one the served page uses (App.config): rows of the tests' own, written
+''' through the data layer's DataAccess.Scalar.
+''' </summary>
 Public Module TestDb
-
-    Public Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("HospitalDb").ConnectionString)
-            con.Open()
-            Using cmd As New NpgsqlCommand(sql, con)
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("p" & i, values(i))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     Public Function NewId() As String
         Return "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpperInvariant()
