@@ -37,11 +37,12 @@ Public Class PageTests
         _page.Post(_page.Fields.First(Function(f) f(0).EndsWith("$hidSlno") AndAlso f(1) = slno)(0).Replace("hidSlno", button))
     End Sub
 
-    ''' <summary>Finds a new inpatient admitted two days ago, adds a cause and saves; the entry's DR_SLNO.</summary>
+    ''' <summary>Finds a new inpatient admitted two days ago, adds a cause and saves it as declared by
+    ''' D02 (picked in the doctor search); the entry's DR_SLNO.</summary>
     Private Function SavedEntry(ByVal ptNo As String) As String
         Find(ptNo)
         AddCause("Pneumonia", "J18.9")
-        _page.Post("btSave", "txtTypeOfDeath", "Natural's", "ddlNextOfKin", "5")
+        _page.Post("btSave", "txtTypeOfDeath", "Natural's", "ddlNextOfKin", "5", "txtDeathDeclrdDoctor", "Dr. Meera Nair", "hdndocode", "D02")
         Assert.That(_page.Shows("ShowError('Info','Data updated successfully')"), _page.Html)
         Return LatestEntry(ptNo)
     End Function
@@ -124,12 +125,14 @@ Public Class PageTests
         Assert.That(_page.Field("ddlNextOfKin"), [Is].EqualTo("5"))
         Assert.That(_page.Field("txtBed2"), [Is].EqualTo("General Ward"))
         Assert.That(_page.Column("hidic_code"), [Is].EqualTo({"J18.9"}))
+        Assert.That(_page.Field("txtDeathDeclrdDoctor"), [Is].EqualTo("Dr. Meera Nair"))
         Assert.That(_page.Shows("$('#BtDelete').css('display','inline-block');"))
 
         _page.Post("btSave", "txtTypeOfDeath", "Cardiac arrest")
         Assert.That(_page.Shows("ShowError('Info','Data updated successfully')"))
         Assert.That(LatestEntry(ptNo), [Is].EqualTo(slno), "updated, not added")
         Assert.That((New IPAdmissionBLL).GetDeathDetails("", slno, "").Rows(0)("DRC_TYPE"), [Is].EqualTo("Cardiac arrest"))
+        Assert.That(Scalar("SELECT drc_decdocode FROM death_register WHERE dr_slno::text = @p0", slno), [Is].EqualTo("D02"))
     End Sub
 
     <Test>
