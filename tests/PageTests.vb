@@ -131,8 +131,9 @@ Public Class PageTests
         _page.Post("btSave", "txtTypeOfDeath", "Cardiac arrest")
         Assert.That(_page.Shows("ShowError('Info','Data updated successfully')"))
         Assert.That(LatestEntry(ptNo), [Is].EqualTo(slno), "updated, not added")
-        Assert.That((New IPAdmissionBLL).GetDeathDetails("", slno, "").Rows(0)("DRC_TYPE"), [Is].EqualTo("Cardiac arrest"))
-        Assert.That(Scalar("SELECT drc_decdocode FROM death_register WHERE dr_slno::text = @p0", slno), [Is].EqualTo("D02"))
+        Dim entry As DataRow = (New IPAdmissionBLL).GetDeathDetails("", slno, "").Rows(0)
+        Assert.That(entry("DRC_TYPE"), [Is].EqualTo("Cardiac arrest"))
+        Assert.That(entry("DRC_DECDOCODE"), [Is].EqualTo("D02"))
     End Sub
 
     <Test>
