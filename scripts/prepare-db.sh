@@ -1,9 +1,15 @@
 #!/usr/bin/env bash
 # Usage: scripts/prepare-db.sh DBNAME [--fresh]
 # Creates the role deathentry and the database DBNAME where they are missing (DBNAME anew with --fresh),
-# then loads the schema and the stand-in sample rows. PostgreSQL must be running.
+# then loads the schema and the stand-in sample rows. Starts PostgreSQL 15's main cluster where it doesn't answer.
 set -euo pipefail
 cd "$(dirname "$0")/.."
+# A machine state may keep the pid and lock files of a server that no longer runs, and their pid may belong to
+# another process: so ask the server itself, and drop those files when no postgres process runs.
+if ! pg_isready -q; then
+  pgrep -x postgres >/dev/null || rm -f /var/lib/postgresql/15/main/postmaster.pid /var/run/postgresql/.s.PGSQL.5432.lock
+  pg_ctlcluster 15 main start
+fi
 db=$1
 as_postgres() { (cd / && runuser -u postgres -- "$@"); }
 as_postgres psql -qtAc "SELECT 1 FROM pg_roles WHERE rolname = 'deathentry'" | grep -q 1 ||

@@ -5,7 +5,6 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 port=${PORT:-8080}
 dotnet build src/App.vbproj -nologo -v q
-pg_ctlcluster 15 main status >/dev/null || pg_ctlcluster 15 main start
 scripts/prepare-db.sh deathentry
 run=$(mktemp -d)
 cat > "$run/nginx.conf" <<CONF
