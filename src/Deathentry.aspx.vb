@@ -298,6 +298,7 @@ Public Class IP_Deathentry
             txtBed2.Text = ""
             txtDocAdmitted.Text = ""
             txtDeathDeclrdDoctor.Text = ""
+            hdndocode.Value = ""
             txtDeathDate.Text = Date.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
             hdncurrentdate.Value = Date.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
             lblYrAge.InnerText = ""
@@ -316,6 +317,8 @@ Public Class IP_Deathentry
 
             txtPatientNo.Focus()
             hdnEdit.Value = ""
+            ' A cleared form starts a new entry, also when a saved one was open.
+            HdSaveMode.Value = "Save"
             _genFunc.RunScript(Me, "$('#PatInf2').hide();", True)
         Catch ex As Exception
             _genFunc.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -416,6 +419,9 @@ Public Class IP_Deathentry
             End If
 
 
+            ' The patient has no entry yet, so a found patient starts a new one, also when a saved
+            ' entry was open.
+            HdSaveMode.Value = "Save"
             dt = _ipAdmissionBll.Getdata(patno, "DE")
 
             If (dt.Rows.Count > 0) Then
@@ -484,6 +490,7 @@ Public Class IP_Deathentry
                 lblAgeDay.InnerText = IIf(IsDBNull(dt.Rows(0).Item("PTN_DAYAGE").ToString()), "", dt.Rows(0).Item("PTN_DAYAGE").ToString())
                 ' The declaring doctor is always chosen fresh for a new entry.
                 txtDeathDeclrdDoctor.Text = ""
+                hdndocode.Value = ""
                 ' Everything is enabled first, then the fields taken from the admission record are
                 ' locked again.
                 EnableControlls()
@@ -550,6 +557,7 @@ Public Class IP_Deathentry
                     lblAgeDay.InnerText = IIf(IsDBNull(dt.Rows(0).Item("PTN_DAYAGE").ToString()), "", dt.Rows(0).Item("PTN_DAYAGE").ToString())
 
                     txtDeathDeclrdDoctor.Text = ""
+                    hdndocode.Value = ""
                     EnableControlls()
                     _genFunc.RunScript(Me, "DrawPicker();", True)
                     txtAdmissionDate.Enabled = False
@@ -1122,12 +1130,13 @@ Public Class IP_Deathentry
             Dim deathDateTime As DateTime
             Dim reportDate As DateTime
 
-            ' An empty register number skips the duplicate lookup. SaveDeathEntry can still report
-            ' a duplicate as "Invalid Regno".
+            ' An empty register number skips the duplicate lookup. In Edit mode the open entry
+            ' holds its own number, so only SaveDeathEntry, which leaves that entry out, reports
+            ' a duplicate there, as "Invalid Regno".
             If (txtRegNo.Text <> "") Then
                 regtdup = _ipAdmissionBll.GetDuplicateRegNo((txtRegNo.Text))
-
-            ElseIf (regtdup > 0) Then
+            End If
+            If (regtdup > 0 AndAlso HdSaveMode.Value <> "Edit") Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Duplicate register number');", False)
                 txtRegNo.Focus()
                 _genFunc.RunScript(Me, "$('#PatInf2').hide();", True)
@@ -1218,8 +1227,8 @@ Public Class IP_Deathentry
             deathentrydto.DR_NO = serialNo
             deathentrydto.DR_SLNO = Request("drslno")
 
-            ' An entry date that cannot be parsed throws here. The catch only logs it, so nothing
-            ' is saved and the user gets no message.
+            ' An entry date that cannot be parsed throws here. The catch logs it and tells the
+            ' user that the data cannot be saved.
             If (_genFunc.ConvertToDate((refdate.InnerText), dtDath, "dd/MM/yyyy") = False) Then
                 Throw New System.Exception("Invalid Death Entry Date")
             End If
@@ -1328,9 +1337,9 @@ Public Class IP_Deathentry
             ' register number. Any other value is shown as a failed save.
             savedStatus = _ipAdmissionBll.SaveDeathEntry(deathlist, deathentrydto, deathentrymode)
 
-            ' In edit mode the host frame is pointed back at a blank entry page before the save
-            ' result is checked, so this happens whether or not the save succeeded.
-            If deathentrymode = "Edit" Then
+            ' After a successful edit the host frame is pointed back at a blank entry page. A failed
+            ' one keeps the page, with its edits and its message.
+            If deathentrymode = "Edit" AndAlso savedStatus = "True" Then
                 If Request("Module") = "MD" Then
                     _genFunc.RunScript(Me, "window.parent.$('#CallingPageDiv').attr('src', '../IP/Deathentry.aspx?Module=MD');", False)
                 ElseIf Request("Module") = "NS" Then
@@ -1367,6 +1376,7 @@ Public Class IP_Deathentry
 
         Catch ex As Exception
             _genFunc.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFunc.RunScript(Me, "ShowError('Warning','Data cannnot be saved');", False)
 
         End Try
         ' These run after both success and logged exceptions. The validation exits above skip

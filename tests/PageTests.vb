@@ -134,6 +134,14 @@ Public Class PageTests
         Dim entry As DataRow = (New IPAdmissionBLL).GetDeathDetails("", slno, "").Rows(0)
         Assert.That(entry("DRC_TYPE"), [Is].EqualTo("Cardiac arrest"))
         Assert.That(entry("DRC_DECDOCODE"), [Is].EqualTo("D02"))
+
+        ' Another patient found in the open entry is saved as a new entry, with no declaring doctor.
+        Dim other As String = NewPatient(Date.Today.AddDays(-2), Nothing)
+        _page.Open("?drslno=" & slno & "&IPOP=I")
+        _page.Post("btnPatientSearch", "txtPatientNo", other)
+        _page.Post("btSave")
+        Assert.That(LatestEntry(ptNo), [Is].EqualTo(slno), "the open entry is kept")
+        Assert.That((New IPAdmissionBLL).GetDeathDetails(other, LatestEntry(other), "").Rows(0)("DRC_DECDOCODE"), [Is].EqualTo(""))
     End Sub
 
     <Test>
@@ -149,10 +157,12 @@ Public Class PageTests
 
     <Test>
     Public Sub ClearCloseAndEdit()
-        Find(NewPatient(Date.Today.AddDays(-1), Nothing))
+        _page.Open("?drslno=" & SavedEntry(NewPatient(Date.Today.AddDays(-2), Nothing)) & "&IPOP=I")
         _page.Post("btClear")
         Assert.That(_page.Field("txtPatientNo"), [Is].EqualTo(""))
         Assert.That(_page.Field("txtName"), [Is].EqualTo(""))
+        Assert.That(_page.Field("HdSaveMode"), [Is].EqualTo("Save"), "a cleared form starts a new entry")
+        Assert.That(_page.Field("hdndocode"), [Is].EqualTo(""), "the declaring doctor goes with the form")
         _page.Post("btnClose")
         Assert.That(_page.Shows("window.parent.$('#CallingPageDiv').dialog('close');"))
         _page.Post("btnEdit")
@@ -195,6 +205,11 @@ Public Class PageTests
         Find(NewPatient(Date.Today.AddDays(-1), Nothing))
         _page.Post("btSave", "txtRegNo", regNo)
         Assert.That(_page.Shows("ShowError('Warning','Duplicate register number')"))
+
+        _page.Open("?drslno=" & SavedEntry(NewPatient(Date.Today.AddDays(-2), Nothing)) & "&IPOP=I")
+        _page.Post("btSave", "txtRegNo", regNo)
+        Assert.That(_page.Shows("ShowError('Warning','Duplicate register number')"), "in Edit mode too")
+        Assert.That(_page.Shows("attr('src', '../IP/Deathentry.aspx')"), [Is].False, "a refused edit keeps the page")
     End Sub
 
     ' loadData's answers
