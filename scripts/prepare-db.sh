@@ -5,9 +5,12 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 # A machine state may keep the pid and lock files of a server that no longer runs, and their pid may belong to
-# another process: so ask the server itself, and drop those files when no postgres process runs.
+# another process or to that server, killed and not yet reaped: so ask the server itself, and drop each file
+# whose pid is no live postgres (a reaped-to-be server has an empty command line).
 if ! pg_isready -q; then
-  pgrep -x postgres >/dev/null || rm -f /var/lib/postgresql/15/main/postmaster.pid /var/run/postgresql/.s.PGSQL.5432.lock
+  for f in /var/lib/postgresql/15/main/postmaster.pid /var/run/postgresql/.s.PGSQL.5432.lock; do
+    grep -qas postgres "/proc/$(head -1 "$f" 2>/dev/null)/cmdline" || rm -f "$f"
+  done
   pg_ctlcluster 15 main start
 fi
 db=$1
