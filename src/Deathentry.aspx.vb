@@ -92,15 +92,14 @@ Public Class IP_Deathentry
     Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
 
     ''' <summary>
-    ''' A new page instance serves every request, so these fields start empty each time. _dt, edited
-    ''' and rptrFlg never carry values between postbacks.
+    ''' A new page instance serves every request, so these fields start empty each time. _dt and
+    ''' edited never carry values between postbacks.
     ''' </summary>
     Private _ipAdmissionBll As New IPAdmissionBLL
     Private _genFunc As New GenFunction
     Dim _dt As New DataTable
     Dim edited As String = ""
     Dim dsdata As String
-    Dim rptrFlg As String
 
     ''' <summary>
     ''' Runs on every request, including partial postbacks of UpdatePanel1. Client scripts that must
@@ -126,8 +125,6 @@ Public Class IP_Deathentry
         End If
 
         _genFunc.RunScript(Me, "DrawPicker();", True)
-        If Request("Module") = "MD" Or Request("Callfrom") = "MRDICD" Then
-        End If
 
         If Request("Module") = "CA" Then
             _genFunc.RunScript(Me, "$('#DivTitle').hide();", True)
@@ -174,7 +171,6 @@ Public Class IP_Deathentry
                 _genFunc.RunScript(Me, "$('#btnPatientSearch').click();", True)
             End If
 
-            Dim bll As New BillingBLL
             Dim hoCode As String
             hoCode = Session("HoCode")
             Dim serialNo As String = _ipAdmissionBll.GetSerialNo(hoCode)
@@ -256,7 +252,6 @@ Public Class IP_Deathentry
 
             hfmhcode.Value = Session("HoCode")
 
-            Dim bll As New BillingBLL
             Dim hoCode As String
             hoCode = Session("HoCode")
             Dim serialNo As String = _ipAdmissionBll.GetSerialNo(hoCode)
@@ -378,11 +373,7 @@ Public Class IP_Deathentry
     ''' </summary>
     Public Sub loadData()
         Dim dt As New DataTable
-        Dim SexCode As String = ""
-        Dim salCode As String = ""
         Dim patno As String = ""
-        Dim patientID As String = ""
-        Dim checkname As String = ""
 
         Try
             patno = txtPatientNo.Text
@@ -401,7 +392,6 @@ Public Class IP_Deathentry
 
 
 
-            Dim dtotp As New DataTable
             Dim DtlsFlg As String
 
             ' "Y" means a death entry already exists for this patient, so a second one cannot be
@@ -426,17 +416,6 @@ Public Class IP_Deathentry
 
             If (dt.Rows.Count > 0) Then
 
-
-                Dim rptdt As New DataTable
-                rptdt.Columns.Add("Slno")
-                rptdt.Columns.Add("ICDSDescription")
-                rptdt.Columns.Add("Code")
-                rptdt.Columns.Add("OldCode")
-                rptdt.Columns.Add("Icdlevel")
-                rptdt.Columns.Add("Icdtype")
-                rptdt.Columns.Add("ICC_VERSION")
-                rptdt.Columns.Add("Edit/Add")
-                rptdt.Columns.Add("Delete/Clear")
 
                 hdVsSlNo.Value = ""
                 ' An inpatient entry identifies the stay by IP_No. The visit serial is blanked so
@@ -593,7 +572,6 @@ Public Class IP_Deathentry
     ''' the delete button is shown whenever the entry is found.
     ''' </summary>
     Public Sub loadDeathdata()
-        Dim salCode As String = ""
         Dim sexCode As String = ""
         Dim patientID As String = ""
         Dim DrNo As String = ""
@@ -712,20 +690,15 @@ Public Class IP_Deathentry
                 HidDrSlno.Value = DrNo
                 Dim dtl As New DataTable
                 dtl = _ipAdmissionBll.GetDeathReason(DrNo)
-                If dtl.Rows.Count > 0 Then
-                    rptrFlg = "True"
-                End If
                 rptDeathReason.DataSource = dtl
                 rptDeathReason.DataBind()
                 Dim Icdl As Integer = 0
                 Dim IcdLevel As Label
-                Dim cbbtn As ImageButton
                 Dim cdbtn As ImageButton
                 For Each item As RepeaterItem In rptDeathReason.Items
                     IcdLevel = CType(item.FindControl("IcdLevel"), Label)
                     If IcdLevel.Text = "Principal" Then Icdl = 1
 
-                    cbbtn = CType(item.FindControl("ImbtnEditRow"), ImageButton)
                     cdbtn = CType(item.FindControl("ImbtnDeleteRow"), ImageButton)
                     ' Saved causes start without their delete button. btnEdit shows the buttons
                     ' again on the client.
@@ -1061,7 +1034,6 @@ Public Class IP_Deathentry
     Private Function LoadSpecificRights(ByRef Rights As String) As Boolean
         Dim _menuBLL As New Cylaza.Mediware.CAS.Domain.MenuBLL
         Dim _dtuserdata As New DataTable
-        Dim Genfunc As New GenFunction
         Dim strregno As String
         Dim certificate As Boolean
         strregno = ""
@@ -1118,14 +1090,11 @@ Public Class IP_Deathentry
         Dim regtdup As Integer = 0
         Try
             Dim deathlist As List(Of DeathIcdDto)
-            Dim dtTypeResults As String
             Dim dtDath As DateTime
             Dim dtDate As DateTime
-            Dim reportList As List(Of String) = New List(Of String)
             Dim deathentrydto As New DeathEntryDto
             Dim strSex As String = ""
             Dim fromDate As DateTime
-            Dim strreportdt As String
             Dim compdate As DateTime
             Dim deathDateTime As DateTime
             Dim reportDate As DateTime
@@ -1330,7 +1299,6 @@ Public Class IP_Deathentry
 
             Dim savedStatus As String = ""
             Dim deathentrymode As String = ""
-            Dim DeathEntryNo As String = ""
 
             deathentrymode = HdSaveMode.Value.Replace("'", "")
             ' SaveDeathEntry reports "True" on success and "Invalid Regno" for a duplicate
@@ -1393,8 +1361,6 @@ Public Class IP_Deathentry
         Dim _cls As New MRDPatientLinkingBLL
         Dim dt As New DataTable
         Dim strMessage As String = ""
-        ' This local GenFunction hides the page field of the same name inside this function.
-        Dim _genFunc As New GenFunction
         Try
             dt = _cls.CheckPatientMessage(PatientNo)
             If dt.Rows.Count > 0 Then
@@ -1415,7 +1381,6 @@ Public Class IP_Deathentry
             Return True
 
         Catch ex As Exception
-            Dim logFunc As New GenFunction
             _genFunc.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             Return False
         End Try
