@@ -1103,7 +1103,7 @@ Public Class IP_Deathentry
             ' holds its own number, so only SaveDeathEntry, which leaves that entry out, reports
             ' a duplicate there, as "Invalid Regno".
             If (txtRegNo.Text <> "") Then
-                regtdup = _ipAdmissionBll.GetDuplicateRegNo((txtRegNo.Text))
+                regtdup = _ipAdmissionBll.GetDuplicateRegNo(txtRegNo.Text)
             End If
             If (regtdup > 0 AndAlso HdSaveMode.Value <> "Edit") Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Duplicate register number');", False)
@@ -1198,7 +1198,7 @@ Public Class IP_Deathentry
 
             ' An entry date that cannot be parsed throws here. The catch logs it and tells the
             ' user that the data cannot be saved.
-            If (_genFunc.ConvertToDate((refdate.InnerText), dtDath, "dd/MM/yyyy") = False) Then
+            If (_genFunc.ConvertToDate(refdate.InnerText, dtDath, "dd/MM/yyyy") = False) Then
                 Throw New System.Exception("Invalid Death Entry Date")
             End If
             deathentrydto.DRD_DATE = dtDath
@@ -1229,27 +1229,23 @@ Public Class IP_Deathentry
             deathentrydto.PTN_MONTHAGE = lblMnthAge.InnerText.Replace("'", "")
             deathentrydto.PTN_DAYAGE = lblAgeDay.InnerText.Replace("'", "")
 
-            deathentrydto.RE_CODE = ddlNextOfKin.SelectedValue.ToString()
+            deathentrydto.RE_CODE = ddlNextOfKin.SelectedValue
             _genFunc.ConvertToDate(txtDeathDate.Text, deathDateTime, "dd/MM/yyyy hh:mm:ss tt")
             deathentrydto.DRD_DEATH = deathDateTime
             deathentrydto.DRC_RELATIVE = txtKinName.Text.Replace("'", "")
             deathentrydto.BD_CODE = hdBedCode.Value.Replace("'", "")
-            deathentrydto.DRC_ADDOCODE = CType(Me.hdDocCode.Value, String).Replace("'", "")
-            deathentrydto.DRC_DECDOCODE = CType(Me.hdndocode.Value, String).Replace("'", "")
+            deathentrydto.DRC_ADDOCODE = hdDocCode.Value.Replace("'", "")
+            deathentrydto.DRC_DECDOCODE = hdndocode.Value.Replace("'", "")
             ' Type of death keeps apostrophes as typed. The other text fields drop apostrophes
             ' entirely.
             deathentrydto.DRC_TYPE = txtTypeOfDeath.Text
-            Dim bvc As Boolean
-
             ' Both checkboxes are stored as "Y" or "N".
-            bvc = chkbroughtdead.Checked
-            If (CType(bvc.ToString.Trim, Boolean) = True) Then
+            If chkbroughtdead.Checked Then
                 deathentrydto.DRC_BRAUGHTDEAD = "Y"
             Else
                 deathentrydto.DRC_BRAUGHTDEAD = "N"
             End If
-            bvc = chkmlc.Checked
-            If (CType(bvc.ToString.Trim, Boolean) = True) Then
+            If chkmlc.Checked Then
                 deathentrydto.DRC_MLC = "Y"
             Else
                 deathentrydto.DRC_MLC = "N"
@@ -1268,7 +1264,7 @@ Public Class IP_Deathentry
             End If
             deathentrydto.US_CODE = Session("UserCode")
             deathentrydto.DRC_MHCODE = Session("HoCode")
-            deathentrydto.DRC_REGNO = (txtRegNo.Text).Trim
+            deathentrydto.DRC_REGNO = txtRegNo.Text.Trim
             _genFunc.ConvertToDate(txtRptdDate.Text, reportDate, "dd/MM/yyyy")
             deathentrydto.DRD_REPORTDT = reportDate
             deathlist = New List(Of DeathIcdDto)
@@ -1285,7 +1281,7 @@ Public Class IP_Deathentry
                         Dim iccversion As String = ""
                         icddt = _icdDomain.GetItems(hdDocCode.Value, "1", "", "", 50, "", "", "", "", "")
 
-                        If (icddt).Rows.Count > 0 Then
+                        If icddt.Rows.Count > 0 Then
                             iccversion = IIf(IsDBNull(icddt.Rows(0).Item("ICC_VERSION").ToString()), "", icddt.Rows(0).Item("ICC_VERSION").ToString())
                         End If
                         deathdto.ICC_VERSION = iccversion
@@ -1323,7 +1319,7 @@ Public Class IP_Deathentry
 
                     ' Both values are JavaScript-encoded because they are placed inside quoted
                     ' string literals in the script.
-                    _genFunc.RunScript(Me, " window.parent.$('#CallingPageDiv').attr('src', '../IP/DischargeEntry.aspx?from=DeathEntry&Ipno=' + '" & HttpUtility.JavaScriptStringEncode(hdIpno.Value()) & "' + '&ptno=' + '" & HttpUtility.JavaScriptStringEncode(txtPatientNo.Text) & "');", True)
+                    _genFunc.RunScript(Me, " window.parent.$('#CallingPageDiv').attr('src', '../IP/DischargeEntry.aspx?from=DeathEntry&Ipno=' + '" & HttpUtility.JavaScriptStringEncode(hdIpno.Value) & "' + '&ptno=' + '" & HttpUtility.JavaScriptStringEncode(txtPatientNo.Text) & "');", True)
                 End If
 
                 ' When called from MRDICD the parent page is refreshed instead of clearing this
