@@ -694,15 +694,15 @@ Public Class IP_Deathentry
                 rptDeathReason.DataBind()
                 Dim Icdl As Integer = 0
                 Dim IcdLevel As Label
-                Dim cdbtn As ImageButton
+                Dim deleteButton As ImageButton
                 For Each item As RepeaterItem In rptDeathReason.Items
                     IcdLevel = CType(item.FindControl("IcdLevel"), Label)
                     If IcdLevel.Text = "Principal" Then Icdl = 1
 
-                    cdbtn = CType(item.FindControl("ImbtnDeleteRow"), ImageButton)
+                    deleteButton = CType(item.FindControl("ImbtnDeleteRow"), ImageButton)
                     ' Saved causes start without their delete button. btnEdit shows the buttons
                     ' again on the client.
-                    cdbtn.Visible = False
+                    deleteButton.Visible = False
                 Next
                 EnableControlls()
 
@@ -997,7 +997,7 @@ Public Class IP_Deathentry
     Protected Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         Try
             Dim deletelist As New List(Of String)
-            Dim deathRegno As String = HidDrSlno.Value
+            Dim deathSlno As String = HidDrSlno.Value
             Dim hocode As String = Session("HoCode")
             Dim ptNo As String = txtPatientNo.Text
             Dim uscode As String = Session("UserCode")
@@ -1007,7 +1007,7 @@ Public Class IP_Deathentry
                 Dim icdC As String = CType(item.FindControl("hidic_code"), HtmlInputHidden).Value
                 deletelist.Add(icdC)
             Next
-            If _ipAdmissionBll.DeleteDeathEntry(deletelist, deathRegno, hocode, ptNo, uscode, doctDeathrfno) Then
+            If _ipAdmissionBll.DeleteDeathEntry(deletelist, deathSlno, hocode, ptNo, uscode, doctDeathrfno) Then
                 _genFunc.RunScript(Me, "ShowError('Info','Data deleted successfully');", False)
                 Call clearData()
                 HdSaveMode.Value = "Save"
@@ -1090,7 +1090,7 @@ Public Class IP_Deathentry
         Dim regtdup As Integer = 0
         Try
             Dim deathlist As List(Of DeathIcdDto)
-            Dim dtDath As DateTime
+            Dim entryDate As DateTime
             Dim dtDate As DateTime
             Dim deathentrydto As New DeathEntryDto
             Dim strSex As String = ""
@@ -1198,10 +1198,10 @@ Public Class IP_Deathentry
 
             ' An entry date that cannot be parsed throws here. The catch logs it and tells the
             ' user that the data cannot be saved.
-            If (_genFunc.ConvertToDate(refdate.InnerText, dtDath, "dd/MM/yyyy") = False) Then
+            If (_genFunc.ConvertToDate(refdate.InnerText, entryDate, "dd/MM/yyyy") = False) Then
                 Throw New System.Exception("Invalid Death Entry Date")
             End If
-            deathentrydto.DRD_DATE = dtDath
+            deathentrydto.DRD_DATE = entryDate
             deathentrydto.PT_NO = lblPatientNo.InnerText.Replace("'", "")
             deathentrydto.SA_CODE = hdSalCode.Value.Replace("'", "")
             deathentrydto.PTC_PTNAME = txtName.Text.Replace("'", "")
@@ -1354,11 +1354,11 @@ Public Class IP_Deathentry
     ''' is shown, the form is cleared and False is returned. A lookup failure also returns False.
     ''' </summary>
     Private Function CheckBlockPatient(ByVal PatientNo As String) As Boolean
-        Dim _cls As New MRDPatientLinkingBLL
+        Dim patientLinkingBll As New MRDPatientLinkingBLL
         Dim dt As New DataTable
         Dim strMessage As String = ""
         Try
-            dt = _cls.CheckPatientMessage(PatientNo)
+            dt = patientLinkingBll.CheckPatientMessage(PatientNo)
             If dt.Rows.Count > 0 Then
                 strMessage = dt.Rows(0)("DESCR").ToString
 
